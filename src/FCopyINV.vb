@@ -23,13 +23,13 @@ Public Class FCopyINV
 
             For i = 1 To CInt(Nud.Value.ToString())
 
-                Dim NewAnlNr As String = GetNewAnlNr(m_ds, 1)
+                Dim NewAnlNr As String = IVMMain.GetNewAnlNr(m_ds, 1)
                 Dim NewINVNR As String = ""
                 Dim query As String
 
                 If chkInventar.Checked Then
                     If chkReplaceWert.Checked = False Then
-                        NewINVNR = GetNewInventarnr(m_ds, 1)
+                        NewINVNR = IVMMain.GetNewInventarnr(m_ds, 1)
                     Else
                         If tbReplaceWert.Text.ToString() <> String.Empty Then
                             Dim dt As New DataTable

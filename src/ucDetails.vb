@@ -488,7 +488,7 @@ Public Class ucDetails
                     Dim strSql = "INSERT INTO T_UM_INVENTAR_SAP "
                     Dim strValues = ""
                     Dim strParams = ""
-                    Dim params = New List(Of Common.DbParameter)
+                    Dim params = New List(Of System.Data.Common.DbParameter)
                     ' A fresh number is fetched here and overwrites the one shown since the
                     ' constructor, so the stored number can differ from the previewed one.
                     Dim AnlNr = IVMMain.GetNewAnlNr(m_ds, 1)
@@ -528,7 +528,7 @@ Public Class ucDetails
                     If Me.ParentForm IsNot Nothing Then Me.ParentForm.Close()
                 Else
                     Dim strSql = "UPDATE T_UM_INVENTAR_SAP SET "
-                    Dim params = New List(Of Common.DbParameter)
+                    Dim params = New List(Of System.Data.Common.DbParameter)
                     For Each dc As DataColumn In m_Row.Table.Columns
                         ' Unique columns are left out so the key is never overwritten. The WHERE
                         ' parameter gets its own name so it cannot clash with a SET parameter of

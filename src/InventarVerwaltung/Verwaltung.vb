@@ -4,7 +4,7 @@ Namespace InventarVerwaltung
 ''' a parameter.
 ''' </summary>
 Public Class Verwaltung
-    Private m_ds As TORTERIO.XMLStructure.TORTERIODataSource
+    Private m_ds As ISH.XMLStructure.ISHDataSource
     Sub New()
     End Sub
 
@@ -14,7 +14,7 @@ Public Class Verwaltung
     ''' PIDX index entry and a PIDX_ASSIGNS link. Errors are shown through LogHandler and not
     ''' rethrown, so callers cannot tell success from failure by the return.
     ''' </summary>
-    Public Shared Sub InventarToAnlagenmanagement(ds As TORTERIO.XMLStructure.TORTERIODataSource)
+    Public Shared Sub InventarToAnlagenmanagement(ds As ISH.XMLStructure.ISHDataSource)
         Dim sql As String
         Dim dt As DataTable
         Try
@@ -41,7 +41,7 @@ Public Class Verwaltung
                 ' One uid per source row, written to both OT_INVENTAR and PIDX. The first delete
                 ' relies on this shared value to find the inventory rows of an index entry.
                 uid = Guid.NewGuid.ToString
-                Dim upd As New TORTERIO.BLL.InsertUpateManager(ds, "TORTERIO_DOX.OT_INVENTAR")
+                Dim upd As New ISH.BLL.InsertUpateManager(ds, "TORTERIO_DOX.OT_INVENTAR")
                 upd.AddDataParameter("UID", uid)
                 upd.AddDataParameter("HID", hid)
                 upd.AddDataParameter("Anlagennummer", r("Anlagennummer"))
@@ -72,7 +72,7 @@ Public Class Verwaltung
                 upd.AddDataParameter("Typ", r("Typ"))
                 upd.AddDataParameter("Nummer", r("Nummer"))
                 upd.PerformInsert()
-                Dim up2 As New TORTERIO.BLL.InsertUpateManager(ds, "TORTERIO_DOX.PIDX")
+                Dim up2 As New ISH.BLL.InsertUpateManager(ds, "TORTERIO_DOX.PIDX")
                 up2.AddDataParameter("uid", uid)
                 up2.AddDataParameter("HID", hid)
                 up2.AddDataParameter("HID_TYPEID", 1)
@@ -85,16 +85,16 @@ Public Class Verwaltung
                 up2.AddDataParameter("sort_type", 20)
                 ' Creator and last changer are both the user running the import, and both dates
                 ' are the same moment.
-                up2.AddDataParameter("cruid", TORTERIO.PlugInLib.PlugInManager.Instance.SecurityProvider.CurrentUser.ID)
+                up2.AddDataParameter("cruid", ISH.PlugInLib.PlugInManager.Instance.SecurityProvider.CurrentUser.ID)
                 up2.AddDataParameter("crdat", Now())
-                up2.AddDataParameter("chuid", TORTERIO.PlugInLib.PlugInManager.Instance.SecurityProvider.CurrentUser.ID)
+                up2.AddDataParameter("chuid", ISH.PlugInLib.PlugInManager.Instance.SecurityProvider.CurrentUser.ID)
                 up2.AddDataParameter("chdat", Now())
                 ' Every imported row gets the same type and template. Only the uid, the HID, the
                 ' name and the user and time stamps differ between entries.
                 up2.AddDataParameter("type_uid", "506734cf-2d9b-4f49-be3d-65de3ed46521")
                 up2.AddDataParameter("ref_template_UID", "0B86EBE1-C86F-45DB-8247-5566B10248BF")
                 up2.PerformInsert()
-                Dim up3 As New TORTERIO.BLL.InsertUpateManager(ds, "TORTERIO_DOX.PIDX_ASSIGNS")
+                Dim up3 As New ISH.BLL.InsertUpateManager(ds, "TORTERIO_DOX.PIDX_ASSIGNS")
                 up3.AddDataParameter("xid", "ba1843a6-66b5-42fa-b232-005b224181c7")
                 up3.AddDataParameter("id1", "INV-" & r("Inventarnummer"))
                 up3.AddDataParameter("id2", r("IXFMS_RKVID"))
@@ -106,7 +106,7 @@ Public Class Verwaltung
             ' also ends here, after the deletes.
             MsgBox("Durch")
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(Verwaltung), "Fehler bei der Übernahme ins Anlagenmanagement " & Chr(13) & Chr(10) & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(Verwaltung), "Fehler bei der Übernahme ins Anlagenmanagement " & Chr(13) & Chr(10) & ex.Message, ex)
         End Try
     End Sub
 
@@ -114,7 +114,7 @@ Public Class Verwaltung
     ''' Registers the OT_INVENTAR columns as visible properties in the "Inventarmanagement"
     ''' category, each with a fixed ID. Errors are shown through LogHandler and not rethrown.
     ''' </summary>
-    Public Shared Sub InsertInventarTypeTableFields(ds As TORTERIO.XMLStructure.TORTERIODataSource)
+    Public Shared Sub InsertInventarTypeTableFields(ds As ISH.XMLStructure.ISHDataSource)
         Try
             Dim sql As String
 
@@ -177,7 +177,7 @@ Public Class Verwaltung
 
             End If
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(Verwaltung), "Fehler beim Einfügen der Daten " & Chr(13) & Chr(10) & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(Verwaltung), "Fehler beim Einfügen der Daten " & Chr(13) & Chr(10) & ex.Message, ex)
         End Try
 
     End Sub
