@@ -20,6 +20,29 @@ Namespace ISH.ADGV
         Public Property SortDescription As Dictionary(Of String, String)
         Public Property DefaultCellBehavior As ADGVColumnHeaderCellBehavior
         Public Property DefaultDateTimeGrouping As ADGVFilterMenuDateTimeGrouping
+
+        Protected Overrides Function CreateRowsInstance() As DataGridViewRowCollection
+            Return New BoundRowCollection(Me)
+        End Function
+
+        ''' <summary>
+        ''' Removing a row of a bound grid deletes its item from the data source, as the grid does
+        ''' under .NET; Mono's grid would only drop the row from the screen.
+        ''' </summary>
+        Private Class BoundRowCollection
+            Inherits DataGridViewRowCollection
+            Public Sub New(ByVal Grid As DataGridView)
+                MyBase.New(Grid)
+            End Sub
+
+            Public Overrides Sub RemoveAt(ByVal index As Integer)
+                If DataGridView.DataSource IsNot Nothing Then
+                    DirectCast(DataGridView.BindingContext(DataGridView.DataSource, DataGridView.DataMember), CurrencyManager).RemoveAt(index)
+                Else
+                    MyBase.RemoveAt(index)
+                End If
+            End Sub
+        End Class
     End Class
 End Namespace
 
