@@ -47,21 +47,31 @@ Public Module TestHost
         Return OpenPlugIn(NewDatabase(True, True, GroupLevel, SampleData))
     End Function
 
-    ''' <summary>
-    ''' Runs the action and answers each message box it shows with the next answer (the last one
-    ''' again when they run out); returns the texts of the boxes.
-    ''' </summary>
     Public Function Answer(ByVal Action As Action, ByVal ParamArray Answers() As DialogResult) As List(Of String)
+        Return Dialog(Action, Nothing, Answers)
+    End Function
+
+    ''' <summary>
+    ''' Runs the action; each other form that it opens is handed once to OnForm, and each message box
+    ''' is answered with the next answer (the last one again when they run out) by clicking its button.
+    ''' Returns the texts of the message boxes.
+    ''' </summary>
+    Public Function Dialog(ByVal Action As Action, ByVal OnForm As Action(Of Form), ByVal ParamArray Answers() As DialogResult) As List(Of String)
         Dim texts As New List(Of String)
+        Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                       If f.GetType.Name = "MessageBoxForm" AndAlso f.Visible Then
+                                       If Not f.Visible OrElse seen.Contains(f) Then Continue For
+                                       seen.Add(f)
+                                       If f.GetType.Name = "MessageBoxForm" Then
                                            texts.Add(CStr(f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                                            Dim result As DialogResult = Answers(Math.Min(texts.Count, Answers.Length) - 1)
                                            Dim buttons() As Button = f.GetType.GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
                                            Dim b As Button = buttons.FirstOrDefault(Function(x) x IsNot Nothing AndAlso x.DialogResult = result)
                                            If b IsNot Nothing Then b.PerformClick() Else f.DialogResult = result
+                                       ElseIf OnForm IsNot Nothing Then
+                                           f.BeginInvoke(OnForm, f)
                                        End If
                                    Next
                                End Sub

@@ -21,6 +21,15 @@ Namespace ISH.ADGV
         Public Property DefaultCellBehavior As ADGVColumnHeaderCellBehavior
         Public Property DefaultDateTimeGrouping As ADGVFilterMenuDateTimeGrouping
 
+        ''' <summary>
+        ''' Mono raises SelectionChanged while the row of a removed item is still in the grid; .NET
+        ''' raises it once the rows match the data again, so such a change is not passed on.
+        ''' </summary>
+        Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
+            If DataSource IsNot Nothing AndAlso SelectedRows.Cast(Of DataGridViewRow).Any(Function(r) r.DataBoundItem Is Nothing) Then Return
+            MyBase.OnSelectionChanged(e)
+        End Sub
+
         Protected Overrides Function CreateRowsInstance() As DataGridViewRowCollection
             Return New BoundRowCollection(Me)
         End Function
