@@ -588,7 +588,6 @@ Public Class ucDetails
             If m_Row.Item("IXFMS_RKVID").ToString.Length >= 10 AndAlso m_Row.Item("IXFMS_RKVID").ToString.Substring(0, 10) <> Me.cmbStandort.SelectedValue Then
                 MsgBox("Der zugewiesene Raum passt nicht zum Standort! Raumzuweisung wird aufgehoben.", MsgBoxStyle.Exclamation)
                 m_Row.Item("IXFMS_RKVID") = ""
-                m_Row.Item("raum_bez") = ""
                 Me.txtRaumId.Text = GetRaumBez("")
             End If
             BeginRowEdit()
