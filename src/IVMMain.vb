@@ -175,7 +175,7 @@ Imports ISH.RKVView.CommonUIControls.Tools
     End Sub
 
     Private Sub ContainerFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
-
+        CloseAllReportWindows()
     End Sub
 
     Private Sub ActiveProjectChanged(ByVal sender As Object, ByVal e As ActiveProjectChangedEventArgs)
@@ -280,6 +280,7 @@ Imports ISH.RKVView.CommonUIControls.Tools
             Next
         End If
         If Not m_Details Is Nothing Then m_Details.SelectedGraphElementsChanged(Elements)
+        UpdateReportWindows()
     End Sub
 
     Private Sub RegisterExternalDelegate()

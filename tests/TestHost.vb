@@ -10,7 +10,9 @@ Public Module TestHost
 
     ''' <summary>A new database from the schema, with the current user's rights and the given rows.</summary>
     Public Function NewDatabase(ByVal ReadRight As Boolean, ByVal WriteRight As Boolean, ByVal GroupLevel As Integer, ByVal ParamArray Sql() As String) As String
-        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath, "garlaren-" & Guid.NewGuid.ToString("N") & ".db")
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath, "garlaren-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(IO.Path.Combine(folder, "Berichte"))
+        Dim path As String = IO.Path.Combine(folder, "inventar.db")
         Dim ds As New ISHDataSource(path)
         ds.ExcecuteNonQuery(File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Schema.sql")))
         ds.ExcecuteNonQuery("INSERT INTO T_SEC_RIGHTS (USER_NAME, POLICY, ALLOW_READ, ALLOW_WRITE, GROUP_LEVEL) VALUES (@u, 'Inventarmanagement', @r, @w, @g)",

@@ -3,6 +3,7 @@
 Imports System.Data.Common
 Imports System.IO
 Imports ISH.XMLStructure
+Imports Mono.Data.Sqlite
 
 Namespace ISH.BLL.LROOE
 
@@ -149,12 +150,9 @@ Namespace ISH.BLL.LROOE
                         If p.Key = "@ids" Then value = String.Join(",", (If(p.Value, "")).Split(","c).Select(Function(v) "'" & v.Replace("'", "''") & "'"))
                         sql = sql.Replace(p.Key, value)
                     Next
-                    Using cmd As DbCommand = m_Connection.CreateCommand
-                        cmd.CommandText = ISHDataSource.Translate(sql)
-                        e.Data = New DataTable
-                        Using r As DbDataReader = cmd.ExecuteReader
-                            e.Data.Load(r)
-                        End Using
+                    Using cmd As New SqliteCommand(ISHDataSource.Translate(sql), DirectCast(m_Connection, SqliteConnection)), adapter As New SqliteDataAdapter(cmd)
+                        e.Data = New DataTable("Data")
+                        adapter.Fill(e.Data)
                     End Using
             End Select
             RaiseEvent UpdateReportDataSetEvent(Me, e)
