@@ -98,7 +98,7 @@ Namespace ISH.BLL.LROOE
         Public ReadOnly Property SQLParameters As New Dictionary(Of String, String)
 
         Private ReadOnly m_Pattern As String, m_Connection As DbConnection
-        Friend ReadOnly lstReports As New ListBox With {.Dock = DockStyle.Left, .Width = 220}
+        Friend ReadOnly lstReports As New ListBox With {.Dock = DockStyle.Left, .Width = 220, .FormattingEnabled = True}
         Friend ReadOnly grdData As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False, .RowTemplate = New DataGridViewRow With {.Height = 60}}
         Friend ReadOnly cmdRun As New Button With {.Text = "Ausführen", .AutoSize = True}
         Friend ReadOnly cmdArrange As New Button With {.Text = "Anordnen", .AutoSize = True}

@@ -48,7 +48,6 @@ Public Module Host
 
         Dim frm As New Form With {.Text = IVMMain.ProvidedName, .Size = New Size(1500, 800)}
         Dim menu As New MenuStrip
-        menu.Items.Add("Datei").Enabled = False
         Dim plugin As New IVMMain With {.Dock = DockStyle.Fill, .PlugInManager = PlugInManager.Instance, .ContainerForm = frm, .ContainerFormMenu = menu}
         Dim split As New SplitContainer With {.Dock = DockStyle.Fill, .SplitterDistance = 1050}
         split.Panel1.Controls.Add(plugin)
