@@ -3,27 +3,11 @@ Imports ISH.XMLStructure
 ''' <summary>Issue 3: details, edit and save, new item, delete, copy and the numbering rules.</summary>
 Public Class DetailsTests
 
-    Private Shared Function Details(ByVal p As IVMMain) As ucDetails
-        Return p.panKUInv.Panel2.Controls.OfType(Of ucDetails).Single
-    End Function
-
-    Private Shared Function ShowDetails(ByVal p As IVMMain, ByVal Row As Integer) As ucDetails
-        Raise(p.lnkDetails, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(p.lnkDetails.Links(0)))
-        p.dgInv.CurrentCell = p.dgInv.Rows(Row).Cells(1)
-        Return Details(p)
-    End Function
-
-    Private Shared Function Db(ByVal p As IVMMain) As ISHDataSource
-        Return XMLProject.ActiveProject.GetDataSource(GarlaRen.My.Settings.DataSource)
-    End Function
-
     <Fact>
     Public Sub SelectingARowFillsTheDetails()
         Dim p As IVMMain = OpenSample()
-        Raise(p.lnkDetails, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(p.lnkDetails.Links(0)))
+        Dim d As ucDetails = ShowDetails(p, 1)
         Assert.Equal("Details ausblenden...", p.lnkDetails.Text)
-        Dim d As ucDetails = Details(p)
-        p.dgInv.CurrentCell = p.dgInv.Rows(1).Cells(1)
         Assert.Equal("000000000002", d.txtAnlagenNr.Text)
         Assert.Equal("Schule", d.cmbStandort.Text)
         Assert.Equal("Bildung", d.cmbKostenstelle.Text)
@@ -43,11 +27,11 @@ Public Class DetailsTests
         Dim d As ucDetails = ShowDetails(p, 0)
         d.txtBezeichnung.Text = "Stehpult"
         Assert.Equal({"Daten wurden erfolgreich gespeichert!"}, Answer(Sub() d.cmdSave.PerformClick(), DialogResult.OK))
-        Assert.Equal("Stehpult", Db(p).GetValue("select Bezeichnung from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
+        Assert.Equal("Stehpult", ActiveDataSource().GetValue("select Bezeichnung from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
         d.txtBezeichnung.Text = "Tisch"
         Dim texts As List(Of String) = Answer(Sub() p.dgInv.CurrentCell = p.dgInv.Rows(1).Cells(1), DialogResult.No)
         Assert.StartsWith("Sie haben Daten verändert", texts.Single)
-        Assert.Equal("Stehpult", Db(p).GetValue("select Bezeichnung from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
+        Assert.Equal("Stehpult", ActiveDataSource().GetValue("select Bezeichnung from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
         Raise(p.picFilter, "OnClick", EventArgs.Empty)
         Assert.Equal("Stehpult", Shown(p, "Bezeichnung")(0))
     End Sub
@@ -59,11 +43,11 @@ Public Class DetailsTests
         d.TextBox1.Text = "viel"
         Assert.Empty(Answer(Sub() d.cmdSave.PerformClick(), DialogResult.OK))
         Assert.Equal("Eingabe ist keine gültige Kommazahl!", d.errPro.GetError(d.TextBox1))
-        Assert.Equal(450.5, Db(p).GetValue("select AWERT from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
+        Assert.Equal(450.5, ActiveDataSource().GetValue("select AWERT from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
         d.TextBox1.Text = "12,5"
         Answer(Sub() d.cmdSave.PerformClick(), DialogResult.OK)
         Assert.Equal("", d.errPro.GetError(d.TextBox1))
-        Assert.Equal(12.5, Db(p).GetValue("select AWERT from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
+        Assert.Equal(12.5, ActiveDataSource().GetValue("select AWERT from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
     End Sub
 
     <Fact>
@@ -79,7 +63,7 @@ Public Class DetailsTests
             End Sub, DialogResult.OK)
         Assert.Equal("000000000004/0000", shownNumber)
         Assert.Equal({"Es wurde kein Standortort für das Inventar ausgewählt!"}, texts)
-        Assert.Equal(3L, Db(p).GetValue("select count(*) from T_UM_INVENTAR_SAP"))
+        Assert.Equal(3L, ActiveDataSource().GetValue("select count(*) from T_UM_INVENTAR_SAP"))
         Assert.Equal(3, p.dgInv.Rows.Count)
 
         texts = Dialog(Sub() p.mnuNew.PerformClick(),
@@ -90,7 +74,7 @@ Public Class DetailsTests
                 d.cmdSave.PerformClick()
             End Sub, DialogResult.OK)
         Assert.Equal({"Inventardaten wurden erfolgreich angelegt!"}, texts)
-        Assert.Equal("1000000002 Stuhl 0000", Db(p).GetValue("select Standort || ' ' || Bezeichnung || ' ' || Anlagenunternummer from T_UM_INVENTAR_SAP where Anlagennummer='000000000004'"))
+        Assert.Equal("1000000002 Stuhl 0000", ActiveDataSource().GetValue("select Standort || ' ' || Bezeichnung || ' ' || Anlagenunternummer from T_UM_INVENTAR_SAP where Anlagennummer='000000000004'"))
         Assert.Contains("000000000004", Shown(p))
         Assert.Equal("Anzahl: 4", p.lblFilter.Text)
     End Sub
@@ -103,7 +87,7 @@ Public Class DetailsTests
         Assert.Equal(3, p.dgInv.Rows.Count)
         Answer(Sub() p.mnuDelete.PerformClick(), DialogResult.Yes)
         Assert.Equal({"000000000001", "000000000003"}, Shown(p))
-        Assert.Equal(0L, Db(p).GetValue("select count(*) from T_UM_INVENTAR_SAP where Anlagennummer='000000000002'"))
+        Assert.Equal(0L, ActiveDataSource().GetValue("select count(*) from T_UM_INVENTAR_SAP where Anlagennummer='000000000002'"))
     End Sub
 
     Private Shared Function Copy(ByVal p As IVMMain, ByVal Count As Integer, ByVal Prefix As String) As List(Of String)
@@ -123,13 +107,13 @@ Public Class DetailsTests
         Dim p As IVMMain = OpenPlugIn(NewDatabase(True, True, 100, SampleData.Concat({"UPDATE T_UM_INVENTAR_SAP SET Inventarnummer = '00000007' WHERE Anlagennummer = '000000000003'"}).ToArray))
         p.dgInv.CurrentCell = p.dgInv.Rows(0).Cells(1)
         Assert.Equal({"Kopieren erfolgreich! "}, Copy(p, 2, Nothing))
-        Assert.Equal("000000000004 00000008 Schreibtisch;000000000005 00000009 Schreibtisch", String.Join(";", Db(p).RunQuery("select Anlagennummer || ' ' || Inventarnummer || ' ' || Bezeichnung from T_UM_INVENTAR_SAP where Anlagennummer > '000000000003' order by 1").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
+        Assert.Equal("000000000004 00000008 Schreibtisch;000000000005 00000009 Schreibtisch", String.Join(";", ActiveDataSource().RunQuery("select Anlagennummer || ' ' || Inventarnummer || ' ' || Bezeichnung from T_UM_INVENTAR_SAP where Anlagennummer > '000000000003' order by 1").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
         Assert.Equal(5, p.dgInv.Rows.Count)
-        Db(p).ExcecuteNonQuery("UPDATE T_UM_INVENTAR_SAP SET Inventarnummer = 'AB00042' WHERE Anlagennummer = '000000000003'")
+        ActiveDataSource().ExcecuteNonQuery("UPDATE T_UM_INVENTAR_SAP SET Inventarnummer = 'AB00042' WHERE Anlagennummer = '000000000003'")
         Assert.Equal({"Bitte geben sie einen Wert ein, der ersetzt werden soll. "}, Copy(p, 1, ""))
-        Assert.Equal(5L, Db(p).GetValue("select count(*) from T_UM_INVENTAR_SAP"))
+        Assert.Equal(5L, ActiveDataSource().GetValue("select count(*) from T_UM_INVENTAR_SAP"))
         Copy(p, 2, "AB")
-        Assert.Equal("AB00042,AB00043,AB00044", String.Join(",", Db(p).RunQuery("select Inventarnummer from T_UM_INVENTAR_SAP where Inventarnummer like 'AB%' order by 1").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
+        Assert.Equal("AB00042,AB00043,AB00044", String.Join(",", ActiveDataSource().RunQuery("select Inventarnummer from T_UM_INVENTAR_SAP where Inventarnummer like 'AB%' order by 1").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
     End Sub
 
     <Fact>

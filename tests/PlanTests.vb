@@ -67,15 +67,13 @@ Public Class PlanTests
     <Fact>
     Public Sub OneSelectedRoomIsSetAsTheItemsRoom()
         Dim p As IVMMain = OpenWithRooms()
-        Raise(p.lnkDetails, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(p.lnkDetails.Links(0)))
-        p.dgInv.CurrentCell = p.dgInv.Rows(0).Cells(1)
-        Dim d As ucDetails = p.panKUInv.Panel2.Controls.OfType(Of ucDetails).Single
+        Dim d As ucDetails = ShowDetails(p, 0)
         Plan.Select(Element("1000000001.002"), False)
         Assert.True(d.cmdSetRoom.Enabled)
         d.cmdSetRoom.PerformClick()
         Assert.Equal("RB2", d.txtRaumId.Text)
         Answer(Sub() d.cmdSave.PerformClick(), DialogResult.OK)
-        Assert.Equal("1000000001.002", XMLProject.ActiveProject.GetDataSource(GarlaRen.My.Settings.DataSource).GetValue("select IXFMS_RKVID from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
+        Assert.Equal("1000000001.002", ActiveDataSource().GetValue("select IXFMS_RKVID from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
         Plan.Select(Element("1000000001.001"), True)
         Assert.False(d.cmdSetRoom.Enabled)
         Plan.Select(Nothing, False)

@@ -4,14 +4,8 @@ Imports ISH.XMLStructure
 ''' <summary>Issue 4: the rooms and the documents of an item.</summary>
 Public Class RoomsDocumentsTests
 
-    Private Shared Function ShowDetails(ByVal p As IVMMain, ByVal Row As Integer) As ucDetails
-        Raise(p.lnkDetails, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(p.lnkDetails.Links(0)))
-        p.dgInv.CurrentCell = p.dgInv.Rows(Row).Cells(1)
-        Return p.panKUInv.Panel2.Controls.OfType(Of ucDetails).Single
-    End Function
-
     Private Shared Function Room(ByVal Anlagennummer As String) As Object
-        Return XMLProject.ActiveProject.GetDataSource(GarlaRen.My.Settings.DataSource).GetValue("select Standort || '/' || IXFMS_RKVID from T_UM_INVENTAR_SAP where Anlagennummer='" & Anlagennummer & "'")
+        Return ActiveDataSource().GetValue("select Standort || '/' || IXFMS_RKVID from T_UM_INVENTAR_SAP where Anlagennummer='" & Anlagennummer & "'")
     End Function
 
     <Fact>
@@ -56,7 +50,7 @@ Public Class RoomsDocumentsTests
         Dim db As String = NewDatabase(True, True, 100, SampleData)
         OpenPlugIn(db)
         Dim p As IVMMain = OpenPlugIn(db)
-        Dim ds As ISHDataSource = XMLProject.ActiveProject.GetDataSource(GarlaRen.My.Settings.DataSource)
+        Dim ds As ISHDataSource = ActiveDataSource()
         Assert.Equal("1 1", ds.GetValue("select (select count(*) from T_DOC_CATEGORY where ID='1855') || ' ' || (select count(*) from T_DOC_WORD where CAT_ID=1855 and WID=10)"))
         Dim d As ucDetails = ShowDetails(p, 1)
         Dialog(Sub() d.Dokumente.PerformClick(), Sub(f)

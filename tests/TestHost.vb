@@ -88,6 +88,18 @@ Public Module TestHost
         Return texts
     End Function
 
+    ''' <summary>Shows the details panel and selects the list's row as a click would.</summary>
+    Public Function ShowDetails(ByVal p As IVMMain, ByVal Row As Integer) As ucDetails
+        Raise(p.lnkDetails, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(p.lnkDetails.Links(0)))
+        p.dgInv.CurrentCell = p.dgInv.Rows(Row).Cells(1)
+        Return p.panKUInv.Panel2.Controls.OfType(Of ucDetails).Single
+    End Function
+
+    ''' <summary>The data source that the start made the active project's.</summary>
+    Public Function ActiveDataSource() As ISHDataSource
+        Return XMLProject.ActiveProject.GetDataSource(GarlaRen.My.Settings.DataSource)
+    End Function
+
     ''' <summary>Raises a control's event as a mouse would, through its protected On… method.</summary>
     Public Sub Raise(ByVal Target As Control, ByVal OnMethod As String, ByVal e As EventArgs)
         Target.GetType.GetMethod(OnMethod, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType}, Nothing).Invoke(Target, {e})

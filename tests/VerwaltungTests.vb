@@ -13,7 +13,7 @@ Public Class VerwaltungTests
             "INSERT INTO TORTERIO_DOX.PIDX (uid, HID, crdat) VALUES ('old19', 'INV-9', '2019-06-01 10:00:00'), ('old20', 'INV-8', '2020-06-01 10:00:00')",
             "INSERT INTO TORTERIO_DOX.OT_INVENTAR (UID, HID) VALUES ('old19', 'INV-9'), ('old20', 'INV-8')",
             "INSERT INTO TORTERIO_DOX.PIDX_ASSIGNS (xid, id1, id2) VALUES ('x', 'INV-7', 'r'), ('x', 'DOC-1', 'r')"}).ToArray))
-        Dim ds As ISHDataSource = XMLProject.ActiveProject.GetDataSource(GarlaRen.My.Settings.DataSource)
+        Dim ds As ISHDataSource = ActiveDataSource()
         Assert.Equal({"Wollen Sie die Inventardaten ins Anlagenmanagement übernehmen?" & vbCrLf & "Es werden Daten gelöscht", "Durch"}, Answer(Sub() p.cmnuInventar.PerformClick(), DialogResult.Yes, DialogResult.OK))
         Assert.Equal("old20", Rows(ds, "select UID from TORTERIO_DOX.OT_INVENTAR where UID like 'old%'"))
         Assert.Equal("old20", Rows(ds, "select uid from TORTERIO_DOX.PIDX where uid like 'old%'"))
