@@ -6,12 +6,10 @@ Imports ISH.XMLStructure
 
 Namespace ISH.ADGV
     Public Enum ADGVColumnHeaderCellBehavior
-        SortingFiltering
         DropDownMenu
     End Enum
 
     Public Enum ADGVFilterMenuDateTimeGrouping
-        Tag
         Tag6
     End Enum
 

@@ -82,7 +82,6 @@ Namespace ISH.BLL.LROOE
         Inherits Form
 
         Public Enum FilterScope
-            Alle
             Inventar
         End Enum
 

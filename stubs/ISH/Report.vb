@@ -37,14 +37,10 @@ End Namespace
 Namespace ISH.BLL.Report
 
     Public Class ExcelReportConfig
-        Public Property Name As String
-        Public Property TemplatePath As String
         ''' <summary>The file written, in the user's documents folder, named after the report.</summary>
         Public Property OutPutPath As String
 
         Public Sub New(ByVal Name As String, ByVal TemplatePath As String)
-            Me.Name = Name
-            Me.TemplatePath = TemplatePath
             OutPutPath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), Name & "_" & Now.ToString("yyyyMMddHHmmss") & ".xlsx")
         End Sub
     End Class
@@ -120,12 +116,11 @@ Namespace QRCode
     Public Class QRCode
         Public Enum BorderSize
             Null
-            Standard
         End Enum
 
-        ''' <summary>A Size x Size bitmap of the text's QR code, without a quiet zone for BorderSize.Null.</summary>
+        ''' <summary>A Size x Size bitmap of the text's QR code, without a quiet zone (BorderSize.Null).</summary>
         Public Shared Function GetQRCode(ByVal Text As String, ByVal Size As Integer, ByVal Border As BorderSize) As Image
-            Using gen As New QRCoder.QRCodeGenerator, data As QRCoder.QRCodeData = gen.CreateQrCode(Text, QRCoder.QRCodeGenerator.ECCLevel.M), code As New QRCoder.QRCode(data), raw As Bitmap = code.GetGraphic(10, Color.Black, Color.White, Border <> BorderSize.Null)
+            Using gen As New QRCoder.QRCodeGenerator, data As QRCoder.QRCodeData = gen.CreateQrCode(Text, QRCoder.QRCodeGenerator.ECCLevel.M), code As New QRCoder.QRCode(data), raw As Bitmap = code.GetGraphic(10, Color.Black, Color.White, False)
                 Dim bmp As New Bitmap(Size, Size)
                 Using g As Graphics = Graphics.FromImage(bmp)
                     g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
