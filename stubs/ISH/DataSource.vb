@@ -224,15 +224,13 @@ Namespace ISH.XMLStructure
         ''' <summary>Reads yyyymmdd, dd.mm.yyyy or dd/mm/yyyy (style 103, with any time after it) and yyyy-mm-dd.</summary>
         Friend Shared Function ToDate(ByVal Value As Object) As Object
             Dim s As String = Convert.ToString(Value).Trim
-            Dim m As Match = Regex.Match(s, "^(\d{4})(\d{2})(\d{2})$")
-            If Not m.Success Then m = Regex.Match(s, "^(\d{4})-(\d{1,2})-(\d{1,2})")
-            Dim d As Date
-            If m.Success Then
-                If Date.TryParseExact(m.Groups(1).Value & "-" & m.Groups(2).Value.PadLeft(2, "0"c) & "-" & m.Groups(3).Value.PadLeft(2, "0"c), "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, d) Then Return d.ToString("yyyy-MM-dd")
+            For Each pattern As String In {"^(?<y>\d{4})(?<m>\d{2})(?<d>\d{2})$", "^(?<y>\d{4})-(?<m>\d{1,2})-(?<d>\d{1,2})", "^(?<d>\d{1,2})[./](?<m>\d{1,2})[./](?<y>\d{4})"}
+                Dim m As Match = Regex.Match(s, pattern)
+                If Not m.Success Then Continue For
+                Dim d As Date
+                If Date.TryParseExact(m.Groups("y").Value & "-" & m.Groups("m").Value.PadLeft(2, "0"c) & "-" & m.Groups("d").Value.PadLeft(2, "0"c), "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, d) Then Return d.ToString("yyyy-MM-dd")
                 Return DBNull.Value
-            End If
-            m = Regex.Match(s, "^(\d{1,2})[./](\d{1,2})[./](\d{4})")
-            If m.Success AndAlso Date.TryParseExact(m.Groups(3).Value & "-" & m.Groups(2).Value.PadLeft(2, "0"c) & "-" & m.Groups(1).Value.PadLeft(2, "0"c), "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, d) Then Return d.ToString("yyyy-MM-dd")
+            Next
             Return DBNull.Value
         End Function
     End Class
