@@ -643,7 +643,9 @@ Imports ISH.RKVView.CommonUIControls.Tools
             ElseIf Selected = 1 Then
                 rView.Item("SELECTED") = True
             ElseIf Selected = 2 Then
-                rView.Item("SELECTED") = Not rView.Item("SELECTED")
+                Dim v As Object = rView.Item("SELECTED")
+                If IsDBNull(v) Then v = False
+                rView.Item("SELECTED") = Not v
             End If
         Next
         Me.m_Inventar.AcceptChanges()

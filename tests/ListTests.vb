@@ -81,6 +81,8 @@ Public Class ListTests
     <Fact>
     Public Sub TickRowsAllNoneInvertAndByClick()
         Dim p As IVMMain = OpenSample()
+        p.mnuInvert.PerformClick()
+        Assert.Equal({"True", "True", "True"}, Shown(p, "SELECTED"))
         p.mnuSelectAll.PerformClick()
         Assert.Equal({"True", "True", "True"}, Shown(p, "SELECTED"))
         p.mnuDeselectAll.PerformClick()
