@@ -172,6 +172,9 @@ Public Class ucDetails
                     If c.Name <> "dtpTatRueckgabe" AndAlso c.Name <> "dtpVerleih" Then
                         AddHandler c.Validating, AddressOf txt_Validating
                         AddHandler c.TextChanged, AddressOf txt_TextChanged
+                        If TypeOf c Is ComboBox Then AddHandler DirectCast(c, ComboBox).SelectedValueChanged, AddressOf txt_TextChanged
+                        If TypeOf c Is DateTimePicker Then AddHandler DirectCast(c, DateTimePicker).ValueChanged, AddressOf txt_TextChanged
+                        If TypeOf c Is CheckBox Then AddHandler DirectCast(c, CheckBox).CheckedChanged, AddressOf txt_TextChanged
                     End If
                 End If
             End If

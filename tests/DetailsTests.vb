@@ -25,10 +25,14 @@ Public Class DetailsTests
     Public Sub EditSaveAndAskOnLeavingAChangedRow()
         Dim p As IVMMain = OpenSample()
         Dim d As ucDetails = ShowDetails(p, 0)
+        d.cmbKostenstelle.SelectedIndex = 1
+        Assert.True(d.cmdSave.Enabled)
+        d.dtpAktivierungsdatum.Value = New Date(2023, 1, 15)
+        d.chkNotFound.Checked = True
         d.txtBezeichnung.Text = "Stehpult"
         Assert.Equal({"Daten wurden erfolgreich gespeichert!"}, Answer(Sub() d.cmdSave.PerformClick(), DialogResult.OK))
-        Assert.Equal("Stehpult", ActiveDataSource().GetValue("select Bezeichnung from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
-        d.txtBezeichnung.Text = "Tisch"
+        Assert.Equal("Stehpult K2 20230115 1", ActiveDataSource().GetValue("select Bezeichnung || ' ' || Kostenstelle || ' ' || Aktivierungsdatum || ' ' || NICHT_GEFUNDEN from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
+        d.cmbAnlagenklassen.SelectedIndex = 1
         Dim texts As List(Of String) = Answer(Sub() p.dgInv.CurrentCell = p.dgInv.Rows(1).Cells(1), DialogResult.No)
         Assert.StartsWith("Sie haben Daten verändert", texts.Single)
         Assert.Equal("Stehpult", ActiveDataSource().GetValue("select Bezeichnung from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
