@@ -155,7 +155,13 @@ Namespace ISH.BLL.LROOE
                     End Using
             End Select
             RaiseEvent UpdateReportDataSetEvent(Me, e)
-            If e.Data IsNot Nothing Then grdData.DataSource = If(e.UpdatedData, e.Data)
+            If e.Data Is Nothing Then Return
+            grdData.Columns.Clear()
+            grdData.DataSource = If(e.UpdatedData, e.Data)
+            ' Mono's grid generates no column of an array type, so the QR codes (Byte()) get image columns here.
+            For Each c As DataColumn In DirectCast(grdData.DataSource, DataTable).Columns
+                If c.DataType Is GetType(Byte()) AndAlso Not grdData.Columns.Contains(c.ColumnName) Then grdData.Columns.Add(New DataGridViewImageColumn With {.Name = c.ColumnName, .HeaderText = c.ColumnName, .DataPropertyName = c.ColumnName, .ImageLayout = DataGridViewImageCellLayout.Zoom})
+            Next
         End Sub
     End Class
 
