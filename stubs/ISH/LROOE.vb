@@ -123,7 +123,7 @@ Namespace ISH.BLL.LROOE
             AddHandler lstReports.Format, Sub(s, e) e.Value = ReportName(CStr(e.ListItem))
             AddHandler cmdRun.Click, Sub() If lstReports.SelectedItem IsNot Nothing Then RunReport(CStr(lstReports.SelectedItem))
             AddHandler lstReports.DoubleClick, Sub() cmdRun.PerformClick()
-            ' Mono's image cell cannot format DBNull (a label whose QR code was not made): it stays blank.
+            ' Mono's image cell cannot format DBNull (a label whose QR code was not made): it shows the grid's no-image mark.
             AddHandler grdData.CellFormatting, Sub(s, e) If IsDBNull(e.Value) AndAlso TypeOf grdData.Columns(e.ColumnIndex) Is DataGridViewImageColumn Then e.Value = Nothing : e.FormattingApplied = True
             AddHandler cmdArrange.Click, Sub(s, e) RaiseEvent ArrangeReportWindows(Me, e)
             AddHandler cmdMinimize.Click, Sub(s, e) RaiseEvent MinimizeReportWindows(Me, e)
