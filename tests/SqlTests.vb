@@ -15,8 +15,6 @@ Public Class SqlTests
         Assert.Equal(0L, ds.GetValue("select ISNULL(Convert(int,NULL),0)"))
         Assert.Equal(1L, ds.GetValue("select convert(date,'20190115',103) >= convert(date,'15.01.2019 10:30:00',103) and convert(date,'2019-01-15',103) <= convert(date,'16/01/2019',103)"))
         Assert.Null(ds.GetValue("select convert(date,'00000000',103)"))
-        ds.ExcecuteNonQuery("INSERT INTO TORTERIO_DOX.PIDX (uid, crdat) VALUES ('u', @d)", ds.GetNewParameter("@d", New Date(2019, 5, 1)))
-        Assert.Equal(1L, ds.GetValue("select count(*) from torterio_dox.pidx where year(crdat) = 2019"))
     End Sub
 
 End Class

@@ -21,12 +21,12 @@ Public Class Verwaltung
             ' This delete must run before the PIDX delete below, because it finds its rows through
             ' the PIDX uids. Swapped, the subquery would match nothing and the OT_INVENTAR rows
             ' would stay.
-            Sql = "delete from torterio_dox.ot_inventar where uid in (select uid from torterio_dox.pidx where hid like 'INV-%' and year(crdat) = 2019)"
+            Sql = "delete from torterio_dox.ot_inventar where uid in (select uid from torterio_dox.pidx where hid like 'INV-%')"
             ds.ExcecuteNonQuery(Sql)
-            Sql = "delete from   torterio_dox.pidx where hid like 'INV-%' and year(crdat) = 2019"
+            Sql = "delete from   torterio_dox.pidx where hid like 'INV-%'"
             ds.ExcecuteNonQuery(Sql)
-            ' Unlike the two deletes above, this one has no year filter. It removes every link
-            ' whose id1 starts with 'INV-', whenever it was created.
+            ' Like the two deletes above, this one removes every earlier import, whenever it was
+            ' created: each link whose id1 starts with 'INV-'.
             Sql = "delete from   torterio_dox.pidx_assigns where id1 like 'INV-%'"
             ds.ExcecuteNonQuery(Sql)
             Sql = "select   * from t_um_inventar_sap"
@@ -96,7 +96,7 @@ Public Class Verwaltung
                 up2.PerformInsert()
                 Dim up3 As New ISH.BLL.InsertUpateManager(ds, "TORTERIO_DOX.PIDX_ASSIGNS")
                 up3.AddDataParameter("xid", "ba1843a6-66b5-42fa-b232-005b224181c7")
-                up3.AddDataParameter("id1", "INV-" & r("Inventarnummer"))
+                up3.AddDataParameter("id1", hid)
                 up3.AddDataParameter("id2", r("IXFMS_RKVID"))
                 up3.PerformInsert()
                 i = i + 1

@@ -12,7 +12,6 @@ Namespace ISH.XMLStructure
 
         Shared Sub New()
             SqliteFunction.RegisterFunction(GetType(SqlLen))
-            SqliteFunction.RegisterFunction(GetType(SqlYear))
             SqliteFunction.RegisterFunction(GetType(SqlConvert))
             SqliteFunction.RegisterFunction(GetType(SqlAdd))
         End Sub
@@ -188,17 +187,6 @@ Namespace ISH.XMLStructure
         Public Overrides Function Invoke(ByVal args() As Object) As Object
             If IsDBNull(args(0)) OrElse args(0) Is Nothing Then Return DBNull.Value
             Return CLng(Convert.ToString(args(0)).TrimEnd(" "c).Length)
-        End Function
-    End Class
-
-    ''' <summary>T-SQL YEAR of a date stored as text.</summary>
-    <SqliteFunction(Name:="year", Arguments:=1, FuncType:=FunctionType.Scalar)>
-    Public Class SqlYear
-        Inherits SqliteFunction
-        Public Overrides Function Invoke(ByVal args() As Object) As Object
-            Dim d As Object = SqlConvert.ToDate(args(0))
-            If IsDBNull(d) Then Return d
-            Return CLng(CStr(d).Substring(0, 4))
         End Function
     End Class
 
