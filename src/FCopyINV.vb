@@ -35,7 +35,7 @@ Public Class FCopyINV
                             Dim dt As New DataTable
                             ' Runs on every pass, so each copy continues after the one just
                             ' inserted.
-                            Dim readstamm As String = "select max(replace(inventarnummer,'" + SqlText(tbReplaceWert.Text.ToString()) + "',''))+1 as nextnr," +
+                            Dim readstamm As String = "select max(substring(inventarnummer," + CStr(tbReplaceWert.Text.ToString().Length + 1) + ",len(inventarnummer)))+1 as nextnr," +
                             "len(inventarnummer)-" + CStr(tbReplaceWert.Text.ToString().Length) + " as auffuellende0" +
                         " from T_UM_INVENTAR_SAP" + vbNewLine
 

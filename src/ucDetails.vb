@@ -299,6 +299,7 @@ Public Class ucDetails
                     m_Row.RejectChanges()
                     m_Row.CancelEdit()
                 End If
+                m_Row = dr
                 If dr Is Nothing Then
                     'clear fields
                     m_Row = Nothing
@@ -322,7 +323,7 @@ Public Class ucDetails
                                 If TypeOf b Is TextBox Then
                                     b.Text = ""
                                 ElseIf TypeOf b Is ComboBox Then
-                                    DirectCast(b, ComboBox).SelectedText = ""
+                                    DirectCast(b, ComboBox).SelectedValue = ""
                                 End If
                             ElseIf TypeOf b Is TextBox Then
                                 If c.DataType.Name = GetType(DateTime).Name Then
@@ -358,7 +359,6 @@ Public Class ucDetails
                         Me.txtRaumId.Text = GetRaumBez("xxx509xxx")
                     End If
                 End If
-                m_Row = dr
                 ' This must follow the room lookup above, because setting txtRaumId.Text enables
                 ' cmdSave through txtRaumId_TextChanged.
                 Me.cmdSave.Enabled = False
@@ -484,7 +484,7 @@ Public Class ucDetails
         If Me.ValidateChildren Then
             Try
                 If m_ModeNew Then
-                    If IsDBNull(m_Row.Item("StandortID")) Then
+                    If m_Row.Item("StandortID") & "" = "" Then
                         MsgBox("Es wurde kein Standortort für das Inventar ausgewählt!", vbExclamation, "Hinweis")
                         Return
                     End If
@@ -594,7 +594,7 @@ Public Class ucDetails
                 Me.txtRaumId.Text = GetRaumBez("")
             End If
             BeginRowEdit()
-            m_Row.Item("STANDORT") = Me.cmbStandort.SelectedText
+            m_Row.Item("STANDORT") = IIf(Me.cmbStandort.SelectedValue & "" = "", "", Me.cmbStandort.Text)
             m_Row.Item("STANDORTID") = Me.cmbStandort.SelectedValue
         End If
     End Sub
@@ -607,6 +607,7 @@ Public Class ucDetails
                 Me.txtRaumId.Text = frm.SelectedRoomBez
                 m_Row.Item("IXFMS_RKVID") = frm.SelectedRoomId
             End If
+            frm.Dispose()
         Else
             MsgBox("Bitte wählen Sie zuerst einen Standort aus.", MsgBoxStyle.Information)
         End If
@@ -615,7 +616,7 @@ Public Class ucDetails
     Private Sub cmdDeleteRoom_Click(sender As System.Object, e As System.EventArgs) Handles cmdDeleteRoom.Click
         BeginRowEdit()
         m_Row.Item("IXFMS_RKVID") = String.Empty
-        Me.cmdSave.Enabled = True
+        Me.cmdSave.Enabled = m_SecPol.AllowWrite
         Me.txtRaumId.Text = ""
     End Sub
 
@@ -666,18 +667,18 @@ Public Class ucDetails
     End Function
 
     Private Sub cmdNewImage_Click(sender As System.Object, e As System.EventArgs) Handles cmdNewImage.Click
-        ' The existing file is deleted before the dialog opens, so cancelling the dialog still
-        ' leaves the asset without an image.
-        If System.IO.File.Exists(M_Shared.ImagePathFromInventarNr(m_Row.Item("INVENTARNR"))) Then
-            If Not DeleteImage(m_Row.Item("INVENTARNR")) Then
-                MsgBox("Bild konnte leider nicht gelöscht werden!", MsgBoxStyle.Exclamation, "Löschen...")
-                Exit Sub
-            End If
-        End If
         Try
             Dim dlg As New OpenFileDialog
             dlg.Filter = "Bilddateien|*.jpg;*.gif;*.png;*.bmp"
             If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
+                ' The existing file is deleted only once a new one is chosen, so cancelling the
+                ' dialog keeps the asset's image.
+                If System.IO.File.Exists(M_Shared.ImagePathFromInventarNr(m_Row.Item("INVENTARNR"))) Then
+                    If Not DeleteImage(m_Row.Item("INVENTARNR")) Then
+                        MsgBox("Bild konnte leider nicht gelöscht werden!", MsgBoxStyle.Exclamation, "Löschen...")
+                        Exit Sub
+                    End If
+                End If
                 Dim path As String = PropertyService.Get(Of String)("RKVView.Kunstmanagement.ImagePath", "")
                 path = System.IO.Path.Combine(path, m_Row.Item("INVENTARNR") & System.IO.Path.GetExtension(dlg.FileName))
                 System.IO.File.Copy(dlg.FileName, path)
@@ -742,8 +743,9 @@ Public Class ucDetails
     End Sub
 
     Private Sub txtRaumId_TextChanged(sender As Object, e As EventArgs) Handles txtRaumId.TextChanged
-        ' Any change enables saving, including the text set while a row is loaded.
-        Me.cmdSave.Enabled = True
+        ' Any change enables saving for a user with write rights, including the text set while a
+        ' row is loaded.
+        Me.cmdSave.Enabled = m_SecPol.AllowWrite
     End Sub
 
 #End Region

@@ -17,6 +17,8 @@ Public Class DetailsTests
         Assert.Equal(New Date(2020, 3, 10), d.dtpZuweisungsdatum.Value.Date)
         Assert.Equal(New Date(2020, 5, 5), d.dtpVONDAT.Value.Date)
         Assert.True(d.chkNotFound.Checked)
+        p.dgInv.CurrentCell = p.dgInv.Rows(2).Cells(1)
+        Assert.Equal("", d.cmbORGBEZ.SelectedValue)
         Raise(p.lnkDetails, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(p.lnkDetails.Links(0)))
         Assert.Equal("Details einblenden...", p.lnkDetails.Text)
     End Sub
@@ -36,8 +38,13 @@ Public Class DetailsTests
         Dim texts As List(Of String) = Answer(Sub() p.dgInv.CurrentCell = p.dgInv.Rows(1).Cells(1), DialogResult.No)
         Assert.StartsWith("Sie haben Daten verändert", texts.Single)
         Assert.Equal("Stehpult", ActiveDataSource().GetValue("select Bezeichnung from T_UM_INVENTAR_SAP where Anlagennummer='000000000001'"))
+        ActiveDataSource().ExcecuteNonQuery("UPDATE T_UM_INVENTAR_SAP SET Zuweisungsdatum = '99991231' WHERE Anlagennummer='000000000003'")
         Raise(p.picFilter, "OnClick", EventArgs.Empty)
         Assert.Equal("Stehpult", Shown(p, "Bezeichnung")(0))
+        p.dgInv.CurrentCell = p.dgInv.Rows(2).Cells(1)
+        d.txtBezeichnung.Text = "Bildschirm"
+        Answer(Sub() d.cmdSave.PerformClick(), DialogResult.OK)
+        Assert.Equal("Stehpult,Drucker,Bildschirm", String.Join(",", ActiveDataSource().RunQuery("select Bezeichnung from T_UM_INVENTAR_SAP order by Anlagennummer").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
     End Sub
 
     <Fact>
@@ -118,6 +125,9 @@ Public Class DetailsTests
         Assert.Equal(5L, ActiveDataSource().GetValue("select count(*) from T_UM_INVENTAR_SAP"))
         Copy(p, 2, "AB")
         Assert.Equal("AB00042,AB00043,AB00044", String.Join(",", ActiveDataSource().RunQuery("select Inventarnummer from T_UM_INVENTAR_SAP where Inventarnummer like 'AB%' order by 1").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
+        ActiveDataSource().ExcecuteNonQuery("UPDATE T_UM_INVENTAR_SAP SET Inventarnummer = '1001' WHERE Anlagennummer = '000000000004'")
+        Copy(p, 1, "1")
+        Assert.Equal("1001,1002", String.Join(",", ActiveDataSource().RunQuery("select Inventarnummer from T_UM_INVENTAR_SAP where Inventarnummer like '1%' order by 1").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
     End Sub
 
     <Fact>

@@ -34,6 +34,10 @@ Public Class RoomsDocumentsTests
 
         d.cmbStandort.SelectedValue = ""
         Assert.False(d.cmdRoomSelect.Enabled)
+
+        Dim readOnlyUser As ucDetails = ShowDetails(OpenPlugIn(NewDatabase(True, False, 100, SampleData)), 0)
+        readOnlyUser.cmdDeleteRoom.PerformClick()
+        Assert.False(readOnlyUser.cmdSave.Enabled)
     End Sub
 
     <Fact>
@@ -41,6 +45,7 @@ Public Class RoomsDocumentsTests
         Dim p As IVMMain = OpenSample()
         Dim d As ucDetails = ShowDetails(p, 0)
         Assert.Equal({"Der zugewiesene Raum passt nicht zum Standort! Raumzuweisung wird aufgehoben."}, Answer(Sub() d.cmbStandort.SelectedValue = "1000000002", DialogResult.OK))
+        Assert.Equal("Schule", Shown(p, "Standort")(0))
         Answer(Sub() d.cmdSave.PerformClick(), DialogResult.OK)
         Assert.Equal("1000000002/", Room("000000000001"))
     End Sub
