@@ -479,8 +479,11 @@ Imports ISH.RKVView.CommonUIControls.Tools
                 m_Inventar.AcceptChanges()
             End If
 
+            ' Each column gets its menu item once, on the first load.
             For Each dgCol As DataGridViewColumn In dgInv.Columns
+                If cmnuFilter.Items.ContainsKey(dgCol.Name) Then Continue For
                 Dim mnu As ToolStripMenuItem = cmnuFilter.Items.Add(dgCol.HeaderText)
+                mnu.Name = dgCol.Name
                 mnu.CheckOnClick = True
                 mnu.Checked = True
             Next
@@ -512,7 +515,7 @@ Imports ISH.RKVView.CommonUIControls.Tools
                     Else
                         s &= "[" & col.ColumnName & "]='" & Filter.Replace("'", "''") & "' OR "
                     End If
-                ElseIf IsNumeric(Filter) AndAlso Not col.DataType Is GetType(DateTime) Then
+                ElseIf IsNumeric(Filter) AndAlso Not col.DataType Is GetType(DateTime) AndAlso Not col.DataType Is GetType(Boolean) Then
                     ' Numeric search accepts a comma or a dot as the decimal sign, and only a
                     ' value with exactly one dot is compared. "12,5" becomes "12.5" and matches
                     ' numeric columns. "12" has no dot and is not compared against numeric
@@ -612,6 +615,7 @@ Imports ISH.RKVView.CommonUIControls.Tools
         Else
             Me.m_Inventar.Rows.Remove(dtldetail.NewRow)
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub mnuSelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSelectAll.Click
@@ -703,6 +707,9 @@ Imports ISH.RKVView.CommonUIControls.Tools
         ' Both caches are cleared together so that ExternalDraw never meets an element without its
         ' image. The draw delegate is registered again for the new document.
         m_SelectCache.Clear()
+        For Each i As Image In m_ImageCache.Values
+            i.Dispose()
+        Next
         m_ImageCache.Clear()
         RegisterExternalDelegate()
 
@@ -767,7 +774,7 @@ Imports ISH.RKVView.CommonUIControls.Tools
             fr.Show()
 
         Catch ex As Exception
-
+            LogHandler.ShowError(GetType(IVMMain), "Fehler beim Öffnen der Berichte " & vbCrLf & ex.Message, ex)
         End Try
 
     End Sub
@@ -856,7 +863,7 @@ Imports ISH.RKVView.CommonUIControls.Tools
                         If ds.Tables.Contains("Inventar") Then
                             ' The report is written to the user's documents folder. A timestamp in
                             ' the name keeps repeated runs from overwriting each other.
-                            Dim newWordPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), e.ReportName & "_" & Now.ToString("yyyyMMddhhmmss") & ".docx")
+                            Dim newWordPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), e.ReportName & "_" & Now.ToString("yyyyMMddHHmmss") & ".docx")
                             NewWordFromTemplate(Me.m_datasource, e.ReportPath, newWordPath, ds.Tables("Inventar"))
                             If System.IO.File.Exists(newWordPath) Then
                                 If MsgBox("Möchten Sie den Bericht öffnen?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Bericht...") = MsgBoxResult.Yes Then
@@ -978,7 +985,7 @@ Imports ISH.RKVView.CommonUIControls.Tools
                 e.UpdatedData.AcceptChanges()
             End If
         Catch ex As Exception
-
+            LogHandler.ShowError(GetType(IVMMain), "Fehler beim Erstellen der Berichtsdaten " & vbCrLf & ex.Message, ex)
         End Try
 
     End Sub
@@ -1084,8 +1091,8 @@ Imports ISH.RKVView.CommonUIControls.Tools
     Private Sub dgInv_CellContextMenuStripNeeded(sender As Object, e As DataGridViewCellContextMenuStripNeededEventArgs) Handles dgInv.CellContextMenuStripNeeded
         Try
             ' Right-clicking a cell selects its row, so that the context menu acts on the row
-            ' under the pointer.
-            dgInv.Rows(e.RowIndex).Selected = True
+            ' under the pointer. A column header (row index -1) has no row to select.
+            If e.RowIndex >= 0 Then dgInv.Rows(e.RowIndex).Selected = True
         Catch ex As Exception
             LogHandler.ShowError(GetType(ucDetails), "Fehler  " & ex.Message, ex)
         End Try
