@@ -75,7 +75,7 @@ Imports ISH.RKVView.CommonUIControls.Tools
     ''' combos and LoadData need. LoadHeader must run before ApplyRights, which changes the header.
     ''' Both combos are filled before LoadData reads their SelectedValue.
     ''' </summary>
-    Public Sub LIGMan_OnLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Public Sub IVMMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InitializeControlState()
         Me.m_PlugInManager = Me.PlugInManager
         AddHandler Me.ContainerForm.FormClosing, AddressOf ContainerFormClosing
@@ -341,7 +341,7 @@ Imports ISH.RKVView.CommonUIControls.Tools
         End If
     End Sub
 
-    Private Sub LIGMan_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub IVMMain_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' Centers the two message panels. With panMain 1026 wide and panNoDataSource 576 wide, x =
         ' 513 - 288 = 225.
         Me.panNoDataSource.Location = New Drawing.Point((Me.panMain.Width / 2) - (Me.panNoDataSource.Width / 2), (Me.tpLiegList.Height / 2) - (Me.panNoDataSource.Height / 2))
@@ -568,7 +568,7 @@ Imports ISH.RKVView.CommonUIControls.Tools
         End If
     End Function
 
-    Private Sub dgLIG_RowHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgInv.RowHeaderMouseClick
+    Private Sub dgInv_RowHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgInv.RowHeaderMouseClick
 
     End Sub
 
@@ -688,7 +688,7 @@ Imports ISH.RKVView.CommonUIControls.Tools
     End Sub
 
 
-#Region "Infected Methods"
+#Region "Inherited Methods"
     Public Overrides Sub GraphDocChanged(ByVal GraphDoc As ISH.ISH2DEngine.ISHDocuments.ISHGDocument)
     End Sub
 
