@@ -154,7 +154,7 @@ Imports ISH.RKVView.CommonUIControls.Tools
         ContainerFormMenu.Visible = False
         ' The host form's minimum is the control's minimum plus 10 in width and 30 in height, so
         ' 500 x 400 becomes 510 x 430.
-        ContainerForm.MinimumSize = New Drawing.Size(Me.MinimumSize.Width + DocWID, Me.MinimumSize.Height + 30)
+        ContainerForm.MinimumSize = New Drawing.Size(Me.MinimumSize.Width + 10, Me.MinimumSize.Height + 30)
         ContainerForm.Icon = Icon.FromHandle(My.Resources.PlugInIcon.GetHicon)
 
         Me.dgInv.AutoGenerateColumns = False
@@ -327,9 +327,8 @@ Imports ISH.RKVView.CommonUIControls.Tools
                 e.Graphics.Transform = OrigMatrix
                 Dim s As Integer = 1
                 ' Five nested rectangles, each 1 pixel further in, form a striped frame. They are
-                ' painted outermost first so each inner one covers the middle of the last. DocWID
-                ' (10) acts here as the 2 x 5 pixel growth of the outer rectangle.
-                e.Graphics.FillRectangle(Brushes.Brown, pta.X - 5 * s, pta.Y - 5 * s, w + DocWID * s, h + DocWID * s)
+                ' painted outermost first so each inner one covers the middle of the last.
+                e.Graphics.FillRectangle(Brushes.Brown, pta.X - 5 * s, pta.Y - 5 * s, w + 10 * s, h + 10 * s)
                 e.Graphics.FillRectangle(Brushes.BurlyWood, pta.X - 4 * s, pta.Y - 4 * s, w + 8 * s, h + 8 * s)
                 e.Graphics.FillRectangle(Brushes.LightYellow, pta.X - 3 * s, pta.Y - 3 * s, w + 6 * s, h + 6 * s)
                 e.Graphics.FillRectangle(Brushes.BurlyWood, pta.X - 2 * s, pta.Y - 2 * s, w + 4 * s, h + 4 * s)

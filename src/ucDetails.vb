@@ -196,7 +196,7 @@ Public Class ucDetails
                 ' freed index. Sites are only filtered when GroupLevel is above 100.
                 For i As Integer = dt.Rows.Count - 1 To 0 Step -1
                     Dim dr As DataRow = dt.Rows(i)
-                    If Not LROOESecurityProvider.GetInheritedSecPolicyProjectDependend("Inventarmanagement", dr("liegid").ToString).AllowRead Then dt.Rows.RemoveAt(i)
+                    If Not LROOESecurityProvider.GetInheritedSecPolicyProjectDependend(IVMMain.ProvidedName, dr("liegid").ToString).AllowRead Then dt.Rows.RemoveAt(i)
                 Next
             End If
             ' Each list gets a leading row with value "", so "no assignment" can be selected and
@@ -726,7 +726,7 @@ Public Class ucDetails
         Try
             ' Documents are keyed by "number-subnumber", e.g. number N with sub-number 0000 gives
             ' "N-0000". The settings fall back to the given defaults when they are missing.
-            frmDoc = New FDoc(m_ds, m_PlugInManager, 1855, 10, m_Row!anlagennummer & "-" & m_Row!anlagenunternummer, True)
+            frmDoc = New FDoc(m_ds, m_PlugInManager, IVMMain.DocCatId, IVMMain.DocWID, m_Row!anlagennummer & "-" & m_Row!anlagenunternummer, True)
             frmDoc.DocServerPath = PropertyService.Get(Of String)("RKVView.Documents.DocServerPath", "L:\RKVView_Dokumente")
             frmDoc.DocServerVerifyPath = PropertyService.Get(Of String)("RKVView.Documents.DocServerVerifyPath", "L:\RKVView_Dokumente\Verify")
             frmDoc.DocServerTimeOut = PropertyService.Get(Of Integer)("RKVView.Documents.Timeout", 120)
