@@ -21,7 +21,7 @@ Public Class FCopyINV
     Private Sub cmdCopy_Click(sender As Object, e As EventArgs) Handles cmdCopy.Click
         Try
 
-            For i = 1 To CInt(Nud.Value.ToString())
+            For i = 1 To CInt(Nud.Value)
 
                 Dim NewAnlNr As String = IVMMain.GetNewAnlNr(m_ds, 1)
                 Dim NewINVNR As String = ""
@@ -31,16 +31,16 @@ Public Class FCopyINV
                     If chkReplaceWert.Checked = False Then
                         NewINVNR = IVMMain.GetNewInventarnr(m_ds, 1)
                     Else
-                        If tbReplaceWert.Text.ToString() <> String.Empty Then
+                        If tbReplaceWert.Text <> String.Empty Then
                             Dim dt As New DataTable
                             ' Runs on every pass, so each copy continues after the one just
                             ' inserted.
-                            Dim readstamm As String = "select max(substring(inventarnummer," + CStr(tbReplaceWert.Text.ToString().Length + 1) + ",len(inventarnummer)))+1 as nextnr," +
-                            "len(inventarnummer)-" + CStr(tbReplaceWert.Text.ToString().Length) + " as auffuellende0" +
+                            Dim readstamm As String = "select max(substring(inventarnummer," + CStr(tbReplaceWert.Text.Length + 1) + ",len(inventarnummer)))+1 as nextnr," +
+                            "len(inventarnummer)-" + CStr(tbReplaceWert.Text.Length) + " as auffuellende0" +
                         " from T_UM_INVENTAR_SAP" + vbNewLine
 
-                            readstamm += " where inventarnummer like '" + SqlText(tbReplaceWert.Text.ToString()) + "%'"
-                            readstamm += "group by len(inventarnummer)-" + CStr(tbReplaceWert.Text.ToString().Length)
+                            readstamm += " where inventarnummer like '" + SqlText(tbReplaceWert.Text) + "%'"
+                            readstamm += "group by len(inventarnummer)-" + CStr(tbReplaceWert.Text.Length)
                             dt = m_ds.RunQuery(readstamm)
 
                             ' Without a match the copy keeps an empty inventory number. Only the
@@ -48,7 +48,7 @@ Public Class FCopyINV
                             If dt.Rows.Count > 0 Then
                                 ' Pads the next number to the suffix width. Example: prefix "AB",
                                 ' highest "AB00042" gives nextnr 43 and width 5, so "AB00043".
-                                NewINVNR = tbReplaceWert.Text.ToString() + Strings.Right("000000000" & dt.Rows(0)("nextnr"), CInt(dt.Rows(0)("auffuellende0")))
+                                NewINVNR = tbReplaceWert.Text + Strings.Right("000000000" & dt.Rows(0)("nextnr"), CInt(dt.Rows(0)("auffuellende0")))
                             End If
                         Else
                             MsgBox("Bitte geben sie einen Wert ein, der ersetzt werden soll. ", vbInformation)
@@ -83,7 +83,7 @@ Public Class FCopyINV
         Me.Close()
     End Sub
 
-    Private Sub chkLetztenStellen_CheckedChanged(sender As Object, e As EventArgs) Handles chkReplaceWert.CheckedChanged
+    Private Sub chkReplaceWert_CheckedChanged(sender As Object, e As EventArgs) Handles chkReplaceWert.CheckedChanged
         tbReplaceWert.Enabled = chkReplaceWert.Checked
     End Sub
 End Class

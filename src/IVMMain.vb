@@ -519,9 +519,9 @@ Imports ISH.RKVView.CommonUIControls.Tools
                     ' value with exactly one dot is compared. "12,5" becomes "12.5" and matches
                     ' numeric columns. "12" has no dot and is not compared against numeric
                     ' columns.
-                    Dim tmp As String = Filter.Replace(",", ".").TrimEnd(".").TrimStart(".")
-                    If CharCount(tmp, ".") = 1 Then
-                        s &= col.ColumnName & "=" & tmp & " OR "
+                    Dim number As String = Filter.Replace(",", ".").TrimEnd(".").TrimStart(".")
+                    If CharCount(number, ".") = 1 Then
+                        s &= col.ColumnName & "=" & number & " OR "
                     End If
                 End If
             Next

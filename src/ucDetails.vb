@@ -111,8 +111,6 @@ Public Class ucDetails
         Try
             If m_ModeNew Then
                 Me.ParentForm.SuspendLayout()
-                'ermittle höhe tab
-                Dim tabHeight = Me.tpOverview.Height
                 'setze höhe form (das von Tab+ der Höhe von cmdSave
                 Me.ParentForm.Height = 450
                 Me.ParentForm.Width = 780
@@ -383,12 +381,11 @@ Public Class ucDetails
             Dim b As Control = DirectCast(sender, Control)
             If m_BoundControls.ContainsKey(b.Tag.ToString.ToLower) Then
                 If m_Row IsNot Nothing AndAlso m_Row.Table.Columns.Contains(b.Tag) Then
-                    Dim val As String = b.Text
-                    Dim len As String = CheckData(val, m_Row.Table.Columns.Item(b.Tag))
-                    Me.errPro.SetError(sender, len)
+                    Dim errorText As String = CheckData(b.Text, m_Row.Table.Columns.Item(b.Tag))
+                    Me.errPro.SetError(sender, errorText)
                     ' Cancelling keeps the focus in the field, and ValidateChildren in the save
                     ' handler fails for as long as any field holds an error.
-                    e.Cancel = (len <> String.Empty)
+                    e.Cancel = (errorText <> String.Empty)
                 End If
             End If
         End If

@@ -33,8 +33,6 @@ Public Class Verwaltung
             dt = ds.RunQuery(Sql)
             Dim hid As String
             hid = ""
-            Dim i As Integer
-            i = 0
             For Each r As DataRow In dt.Rows
                 hid = "INV-" + r("inventarnummer").ToString.Replace("-", ".")
                 Dim uid As String
@@ -99,14 +97,13 @@ Public Class Verwaltung
                 up3.AddDataParameter("id1", hid)
                 up3.AddDataParameter("id2", r("IXFMS_RKVID"))
                 up3.PerformInsert()
-                i = i + 1
 
             Next
             ' Reached only when every row was written without an exception. An empty source table
             ' also ends here, after the deletes.
             MsgBox("Durch")
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(Verwaltung), "Fehler bei der Übernahme ins Anlagenmanagement " & Chr(13) & Chr(10) & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(Verwaltung), "Fehler bei der Übernahme ins Anlagenmanagement " & vbCrLf & ex.Message, ex)
         End Try
     End Sub
 
@@ -177,7 +174,7 @@ Public Class Verwaltung
 
             End If
         Catch ex As Exception
-            ISH.LogHandler.ShowError(GetType(Verwaltung), "Fehler beim Einfügen der Daten " & Chr(13) & Chr(10) & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(Verwaltung), "Fehler beim Einfügen der Daten " & vbCrLf & ex.Message, ex)
         End Try
 
     End Sub
