@@ -1,6 +1,6 @@
 Imports ISH.XMLStructure
 
-''' <summary>Issue 3: details, edit and save, new item, delete, copy and the numbering rules.</summary>
+''' <summary>Details, edit and save, new item, delete, copy and the numbering rules.</summary>
 Public Class DetailsTests
 
     <Fact>

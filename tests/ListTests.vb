@@ -1,4 +1,4 @@
-''' <summary>Issue 2: the list screen with its filters, ticks and cuts, under the user's rights.</summary>
+''' <summary>The list screen with its filters, ticks and cuts, under the user's rights.</summary>
 Public Class ListTests
 
     <Fact>

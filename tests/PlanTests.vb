@@ -6,7 +6,7 @@ Imports ISH.ISH2DEngine.ISHGraphObjects
 Imports ISH.XMLStructure
 Imports ISH.XMLStructure.XMLDocument
 
-''' <summary>Issue 5: the floor plan selection, the image markers and the room taken from the plan.</summary>
+''' <summary>The floor plan selection, the image markers and the room taken from the plan.</summary>
 Public Class PlanTests
 
     Private Shared Function OpenWithRooms() As IVMMain

@@ -4,7 +4,7 @@ Imports ISH.BLL.LROOE
 Imports ISH.XMLStructure
 Imports ISH.XMLStructure.XMLDocument
 
-''' <summary>Issue 6: the report window, labels with QR codes, Word and Excel reports, window arrangement.</summary>
+''' <summary>The report window, labels with QR codes, Word and Excel reports, window arrangement.</summary>
 Public Class ReportTests
 
     Private Const ListSql As String = "select inv.Anlagennummer, inv.Inventarnummer, inv.Bezeichnung, qrr.RKV_ID from T_UM_INVENTAR_SAP inv left join QRR_RAUM qrr on qrr.RKV_ID = inv.IXFMS_RKVID where inv.Anlagennummer in (@ids) @selraum order by 1"

@@ -1,7 +1,7 @@
 Imports ISH.CommonUIControls
 Imports ISH.XMLStructure
 
-''' <summary>Issue 4: the rooms and the documents of an item.</summary>
+''' <summary>The rooms and the documents of an item.</summary>
 Public Class RoomsDocumentsTests
 
     Private Shared Function Room(ByVal Anlagennummer As String) As Object

@@ -1,6 +1,6 @@
 Imports ISH.XMLStructure
 
-''' <summary>Issue 2: the T-SQL that the plug-in writes, as the SQLite replacement runs it.</summary>
+''' <summary>The T-SQL that the plug-in writes, as the SQLite replacement runs it.</summary>
 Public Class SqlTests
 
     <Fact>

@@ -1,6 +1,6 @@
 Imports ISH.XMLStructure
 
-''' <summary>Issue 7: the transfer into asset management and the OT_INVENTAR type table fields.</summary>
+''' <summary>The transfer into asset management and the OT_INVENTAR type table fields.</summary>
 Public Class VerwaltungTests
 
     Private Shared Function Rows(ByVal ds As ISHDataSource, ByVal Sql As String) As String
